@@ -498,9 +498,9 @@ numberedquotebeep:
         On Error Resume Next
 
         ' Places the attribution first, because the quote label's height below is taken from its
-        ' Top. Margins are 100 twips, about 7 pixels at 96 DPI.
+        ' Top. Margins are 100 twips, about 7 pixels at 96 DPI; the quote starts below the menu bar.
         lblAttribution.SetBounds(VB6.TwipsToPixelsX(100), VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(Me.ClientRectangle.Height) - VB6.PixelsToTwipsY(lblAttribution.Height) - 100), VB6.TwipsToPixelsX(VB6.PixelsToTwipsX(Me.ClientRectangle.Width) - 200), lblAttribution.Height)
-        lblQuote.SetBounds(VB6.TwipsToPixelsX(100), VB6.TwipsToPixelsY(100), VB6.TwipsToPixelsX(VB6.PixelsToTwipsX(Me.ClientRectangle.Width) - 200), VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(lblAttribution.Top) - VB6.PixelsToTwipsY(lblQuote.Top)))
+        lblQuote.SetBounds(VB6.TwipsToPixelsX(100), MainMenu1.Height + VB6.TwipsToPixelsY(100), VB6.TwipsToPixelsX(VB6.PixelsToTwipsX(Me.ClientRectangle.Width) - 200), VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(lblAttribution.Top) - VB6.PixelsToTwipsY(lblQuote.Top)))
 
     End Sub
 
