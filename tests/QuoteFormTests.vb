@@ -63,6 +63,16 @@ End Class
     End Sub
 
     <Fact>
+    Public Sub RandomQuoteIsAlwaysOneOfTheFile()
+        Using form As New QuoteForm(QuoteMarkFile)
+            For draw As Integer = 1 To 20
+                form.mnuFileRandomQuote.PerformClick()
+                AssertShows(form, form.glngLastQuote)
+            Next
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub FirstPreviousNextLastWrapAround()
         Using form As New QuoteForm(QuoteMarkFile)
             form.Show()
