@@ -262,7 +262,7 @@ Partial Friend Class frmQuote
         strLine1 = ""
         strLine2 = ""
 
-        qmax = CountQuotes(fsQuotes)
+        qmax = CountQuotesInFile()
         If qmax > 0 Then
             GetSelectedQuoteFromFile(1, strLine1, strLine2)
             DisplayQuoteInWindow(Me, 1, qmax, strLine1, strLine2)
@@ -279,7 +279,7 @@ Partial Friend Class frmQuote
         strLine2 = ""
 
 
-        qmax = CountQuotes(fsQuotes)
+        qmax = CountQuotesInFile()
         If qmax > 0 Then
             GetSelectedQuoteFromFile(qmax, strLine1, strLine2)
             DisplayQuoteInWindow(Me, qmax, qmax, strLine1, strLine2)
@@ -296,7 +296,7 @@ Partial Friend Class frmQuote
         strLine1 = ""
         strLine2 = ""
 
-        QuoteCount = CountQuotes(fsQuotes)
+        QuoteCount = CountQuotesInFile()
         ' glngLastQuote is 0 before any display, so the first Next shows quote 1.
         qc = glngLastQuote + 1
         If qc > QuoteCount Then qc = 1
@@ -313,7 +313,7 @@ Partial Friend Class frmQuote
         strLine1 = ""
         strLine2 = ""
 
-        qmax = CountQuotes(fsQuotes)
+        qmax = CountQuotesInFile()
         qc = glngLastQuote - 1
         ' Below 1 wraps to the last quote, so the first Previous shows qmax.
         If qc < 1 Then qc = qmax
@@ -373,7 +373,7 @@ Partial Friend Class frmQuote
                 PrintLine(f1, My.Computer.Clipboard.GetText)
                 PrintLine(f1, "")
                 FileClose(f1)
-                maxquotes = CountQuotes(fsQuotes)
+                maxquotes = CountQuotesInFile()
                 ' The pasted text is taken to be the last counted quote.
                 GetSelectedQuoteFromFile(maxquotes, strline1, strline2)
                 DisplayQuoteInWindow(Me, maxquotes, maxquotes, strline1, strline2)
@@ -409,7 +409,7 @@ PasteError:
 
         On Error GoTo numberedquotebeep
 
-        qmax = CountQuotes(fsQuotes)
+        qmax = CountQuotesInFile()
         ' Pre-fills the prompt with the last shown quote, or with the highest number before any is
         ' shown.
         If glngLastQuote = 0 Then glngLastQuote = qmax
@@ -477,7 +477,7 @@ numberedquotebeep:
         errnum = FindQuote(gstrLastFindString, glngLastFindPos, strline1, strline2, qnumberfound)
         Select Case errnum
             Case 0
-                qmax = CountQuotes(fsQuotes)
+                qmax = CountQuotesInFile()
                 DisplayQuoteInWindow(Me, qnumberfound, qmax, strline1, strline2)
             Case 1
                 MsgBox("No quote was found containing:" & vbNewLine & vbNewLine & gstrLastFindString, MsgBoxStyle.Exclamation, "Find failed!")
@@ -569,10 +569,10 @@ numberedquotebeep:
             ' Trim strips spaces only. A line indented with a tab has the tab as its first
             ' character, so it counts as a quote.
             FirstChar = VB.Left(Trim(sLine), 1)
-            ' Not binds tighter than And, and And binds tighter than Or. So this counts every line
-            ' whose first non-space character is anything but "-". Blank lines and "- author"
-            ' lines are never counted.
-            If FirstChar = """" Or FirstChar = "%" Or Not (FirstChar = "-") And Not (FirstChar = "") Then
+            ' Not binds tighter than And, and And binds tighter than Or. So a percent file counts
+            ' only its "%" lines, and any other file every line whose first non-space character is
+            ' anything but "-". Blank lines and "- author" lines are never counted.
+            If FirstChar = "%" Or gIntFileType <> cintPercentDelimited And (FirstChar = """" Or Not (FirstChar = "-") And Not (FirstChar = "")) Then
 
                 y = y + 1
             End If
@@ -669,8 +669,7 @@ numberedquotebeep:
         Dim numQuotes As Integer
 
         numQuotes = CountQuotes(fsQuotes)
-        ' Only this path subtracts one. Handlers that call CountQuotes directly show the
-        ' unadjusted total.
+        ' A percent file has one "%" line more than it has quotes.
         If gIntFileType = cintPercentDelimited Then numQuotes = numQuotes - 1
 
         CountQuotesInFile = numQuotes

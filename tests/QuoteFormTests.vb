@@ -1,62 +1,41 @@
 Public Class QuoteFormTests
+    ' Each file holds three quotes; Shown(n - 1) is what the form shows of quote n: the quote, then
+    ' its author.
     Private Shared ReadOnly QuoteMarkFile As String() = {"""Alpha quote""", "- Ann", "Talk is cheap", "- Bob", """Third one""", "- Cy"}
+    Private Shared ReadOnly QuoteMarkShown As String() = {"""Alpha quote"" - Ann", "Talk is cheap - Bob", """Third one"" - Cy"}
+    Private Shared ReadOnly PercentFile As String() = {"%", "Alpha line one", "alpha two", "%", "Beta quote", "%", "Gamma quote", "%"}
+    Private Shared ReadOnly PercentShown As String() = {"Alpha line onealpha two", "Beta quote", "Gamma quote"}
 
     ' frmQuote on a quote file of the test's own, with CRLF line ends.
     Private Class QuoteForm
         Inherits frmQuote
+        Public ReadOnly Shown As String()
 
-        Public Sub New(ByVal lines As String())
+        Public Sub New(Optional ByVal percent As Boolean = False)
+            Shown = If(percent, PercentShown, QuoteMarkShown)
             fsQuotes = Path.GetTempFileName()
-            File.WriteAllText(fsQuotes, String.Join(vbCrLf, lines) & vbCrLf)
+            File.WriteAllText(fsQuotes, String.Join(vbCrLf, If(percent, PercentFile, QuoteMarkFile)) & vbCrLf)
         End Sub
-    
-    <Fact>
-    Public Sub EditOpensTheQuoteFileWithNotepad()
-        Dim stubs As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../stubs"))
-        Dim editor As String = Path.GetTempFileName()
-        Dim opened As String = editor & ".opened"
-        File.WriteAllText(editor, "#!/bin/sh" & vbLf & "echo ""$1"" > " & opened & vbLf)
-        Process.Start("chmod", "+x " & editor).WaitForExit()
-        Environment.SetEnvironmentVariable("VISUAL", editor)
-        Environment.SetEnvironmentVariable("PATH", stubs & ":" & Environment.GetEnvironmentVariable("PATH"))
-        Using form As New QuoteForm(QuoteMarkFile)
-            form.mnuFileEdit.PerformClick()
-            For wait As Integer = 1 To 100
-                If File.Exists(opened) AndAlso File.ReadAllText(opened) <> "" Then Exit For
-                Threading.Thread.Sleep(100)
-            Next
-            Assert.Equal(form.fsQuotes, File.ReadAllText(opened).Trim())
-        End Using
-    End Sub
 
-    <Fact>
-    Public Sub LabelsFollowTheWindowSizeBelowTheMenu()
-        Using form As New QuoteForm(QuoteMarkFile)
-            form.Show()
-            form.ClientSize = New Drawing.Size(600, 300)
-            Dim width As Integer = form.lblQuote.Width
-            Dim top As Integer = form.lblAttribution.Top
-            form.ClientSize = New Drawing.Size(700, 400)
-            Assert.Equal(width + 100, form.lblQuote.Width)
-            Assert.Equal(width + 100, form.lblAttribution.Width)
-            Assert.Equal(top + 100, form.lblAttribution.Top)
-            Assert.True(form.lblQuote.Top > form.MainMenu1.Bottom)
-            Assert.Equal(form.lblAttribution.Top, form.lblQuote.Bottom)
-        End Using
-    End Sub
-End Class
+        Public Sub RaiseKeyUp(ByVal keyData As Keys)
+            OnKeyUp(New KeyEventArgs(keyData))
+        End Sub
 
-    ' Checks that the form shows quote n of the quote-mark file, titled with the count of 3.
-    Private Shared Sub AssertShows(ByVal form As frmQuote, ByVal n As Integer)
+        Public Sub RaiseMouse(ByVal button As MouseButtons, ByVal delta As Integer)
+            If button = MouseButtons.None Then OnMouseWheel(New MouseEventArgs(button, 0, 20, 150, delta))
+            If button <> MouseButtons.None Then OnMouseUp(New MouseEventArgs(button, 1, 20, 150, 0))
+        End Sub
+    End Class
+
+    Private Shared Sub AssertShows(ByVal form As QuoteForm, ByVal n As Integer)
         Assert.InRange(n, 1, 3)
         Assert.Equal("Quote # " & n & "/ 3", form.Text)
-        Assert.Equal(QuoteMarkFile(2 * n - 2), form.lblQuote.Text.Trim())
-        Assert.Equal(QuoteMarkFile(2 * n - 1), form.lblAttribution.Text.Trim())
+        Assert.Equal(form.Shown(n - 1), (form.lblQuote.Text.Trim() & " " & form.lblAttribution.Text.Trim()).Trim())
     End Sub
 
     <Fact>
     Public Sub StartShowsAQuoteOfTheFile()
-        Using form As New QuoteForm(QuoteMarkFile)
+        Using form As New QuoteForm()
             form.Show()
             AssertShows(form, form.glngLastQuote)
         End Using
@@ -64,7 +43,7 @@ End Class
 
     <Fact>
     Public Sub RandomQuoteIsAlwaysOneOfTheFile()
-        Using form As New QuoteForm(QuoteMarkFile)
+        Using form As New QuoteForm()
             For draw As Integer = 1 To 20
                 form.mnuFileRandomQuote.PerformClick()
                 AssertShows(form, form.glngLastQuote)
@@ -72,14 +51,20 @@ End Class
         End Using
     End Sub
 
-    <Fact>
-    Public Sub FirstPreviousNextLastWrapAround()
-        Using form As New QuoteForm(QuoteMarkFile)
+    <Theory>
+    <InlineData(False)>
+    <InlineData(True)>
+    Public Sub CountsTheQuotesAndStepsAroundThem(ByVal percent As Boolean)
+        Using form As New QuoteForm(percent)
             form.Show()
+            Assert.Equal(3, form.CountQuotesInFile())
             form.mnuFileLastNumericQuote.PerformClick()
             AssertShows(form, 3)
             form.mnuFileNextNumericQuote.PerformClick()
             AssertShows(form, 1)
+            form.mnuFilePreviousNumericQuote.PerformClick()
+            AssertShows(form, 3)
+            form.mnuFileFirstNumericQuote.PerformClick()
             form.mnuFilePreviousNumericQuote.PerformClick()
             AssertShows(form, 3)
             form.mnuFileFirstNumericQuote.PerformClick()
@@ -90,7 +75,7 @@ End Class
 
     <Fact>
     Public Sub CopyPutsQuoteAndAuthorOnTheClipboard()
-        Using form As New QuoteForm(QuoteMarkFile)
+        Using form As New QuoteForm()
             form.Show()
             form.mnuFileFirstNumericQuote.PerformClick()
             form.mnuEditCopy.PerformClick()
@@ -108,7 +93,7 @@ End Class
         Process.Start("chmod", "+x " & editor).WaitForExit()
         Environment.SetEnvironmentVariable("VISUAL", editor)
         Environment.SetEnvironmentVariable("PATH", stubs & ":" & Environment.GetEnvironmentVariable("PATH"))
-        Using form As New QuoteForm(QuoteMarkFile)
+        Using form As New QuoteForm()
             form.mnuFileEdit.PerformClick()
             For wait As Integer = 1 To 100
                 If File.Exists(opened) AndAlso File.ReadAllText(opened) <> "" Then Exit For
@@ -120,7 +105,7 @@ End Class
 
     <Fact>
     Public Sub LabelsFollowTheWindowSizeBelowTheMenu()
-        Using form As New QuoteForm(QuoteMarkFile)
+        Using form As New QuoteForm()
             form.Show()
             form.ClientSize = New Drawing.Size(600, 300)
             Dim width As Integer = form.lblQuote.Width
