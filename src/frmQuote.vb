@@ -810,35 +810,31 @@ numberedquotebeep:
 
         FileOpen(f1, fsQuotes, OpenMode.Input)
 
-        If lngStartLoc > 1 Then
-            ' lngStartLoc is a file position saved by Seek(f1) after the last match, and 1 means
-            ' start of file. qc still starts at 0, so after a seek the quote number counts from
-            ' the resume point.
-            Seek(f1, lngStartLoc + 1)
-        Else
-        End If
-
+        ' lngStartLoc is the file position that Seek(f1) gave after the last match, and 1 means
+        ' start of file. The file is read from the top, so qc is the quote's number in the file,
+        ' and only a quote that ends past lngStartLoc can match.
         Do While Not (EOF(f1) Or foundquote)
             strline = LineInput(f1)
             Select Case gIntFileType
                 Case cintPercentDelimited
-                    If VB.Left(Trim(strline), 1) = "%" Then
+                    ' The "%" line that ends one quote starts the next.
+                    Do While VB.Left(Trim(strline), 1) = "%" And Not (EOF(f1) Or foundquote)
                         qc = qc + 1
+                        strline1 = ""
                         strline = LineInput(f1)
                         Do While Not (EOF(f1) Or VB.Left(Trim(strline), 1) = "%")
                             strline1 = strline1 & vbNewLine & TrimWhitespace(strline)
                             strline = LineInput(f1)
                         Loop
                         ' InStr uses the default binary compare, so the search is case-sensitive.
-                        If InStr(1, strline1, strToFind) Then
+                        If InStr(1, strline1, strToFind) > 0 And Seek(f1) > lngStartLoc Then
                             'found it
                             foundquote = True 'terminates loop
                             lngQuoteNumber = qc
                             lngStartLoc = Seek(f1)
                         Else
                         End If
-                    Else
-                    End If
+                    Loop
                 Case cintQuoteMarkDelimited
                     firstchar = VB.Left(Trim(strline), 1)
                     If firstchar = """" Or Not (firstchar = "-") And Not (firstchar = "") Then
@@ -847,7 +843,7 @@ numberedquotebeep:
                         ' From here on, errors are skipped and no longer routed to FindQuoteError.
                         On Error Resume Next
                         strline2 = LineInput(f1)
-                        If InStr(1, strline1 & strline2, strToFind) Then
+                        If InStr(1, strline1 & strline2, strToFind) > 0 And Seek(f1) > lngStartLoc Then
                             'found it
                             foundquote = True 'terminates loop
                             lngQuoteNumber = qc

@@ -73,6 +73,22 @@ Public Class QuoteFormTests
         End Using
     End Sub
 
+    ' As after the Find prompt: the text, a search from the top, then Find Next.
+    <Theory>
+    <InlineData(False, "T")>
+    <InlineData(True, "quote")>
+    Public Sub FindAndFindNextShowEachMatchWithItsNumber(ByVal percent As Boolean, ByVal text As String)
+        Using form As New QuoteForm(percent)
+            form.Show()
+            form.gstrLastFindString = text
+            form.glngLastFindPos = 1
+            form.mnuFileFindNext.PerformClick()
+            AssertShows(form, 2)
+            form.mnuFileFindNext.PerformClick()
+            AssertShows(form, 3)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub CopyPutsQuoteAndAuthorOnTheClipboard()
         Using form As New QuoteForm()
