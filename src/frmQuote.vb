@@ -100,6 +100,7 @@ Partial Friend Class frmQuote
             'left click
             Case 2
             'right click
+                mnuFormRightClick.DropDown.Show(Me, eventArgs.Location)
             Case 4
             'middle click
                 DisplayQuote()
@@ -129,9 +130,9 @@ Partial Friend Class frmQuote
 
         ' CShort(True) is -1, so each flag is -1 or 0, and bitwise Not on it works as a logical
         ' test.
-        ctrl = CShort((Shift And 4) > 0)
-        alt = CShort((Shift And 1) > 0)
-        shft = CShort((Shift And 2) > 0)
+        ctrl = CShort((Shift And 2) > 0)
+        alt = CShort((Shift And 4) > 0)
+        shft = CShort((Shift And 1) > 0)
 
         Select Case KeyCode
 
@@ -537,6 +538,10 @@ numberedquotebeep:
         DisplayQuote()
     End Sub
 	
+    Private Sub frmQuote_MouseWheel(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseWheel
+        MouseWheel_Renamed(eventArgs.Button, eventArgs.Delta, eventArgs.X, eventArgs.Y)
+    End Sub
+
 	Public Sub MouseWheel_Renamed(ByVal MouseKeys As Integer, ByVal Rotation As Integer, ByVal Xpos As Integer, ByVal Ypos As Integer)
         On Error Resume Next
 		' Positive rotation (wheel away from the user) steps back one quote.

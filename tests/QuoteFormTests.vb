@@ -21,6 +21,10 @@ Public Class QuoteFormTests
             OnKeyUp(New KeyEventArgs(keyData))
         End Sub
 
+        Public Sub RaiseKeyPress(ByVal key As Char)
+            OnKeyPress(New KeyPressEventArgs(key))
+        End Sub
+
         Public Sub RaiseMouse(ByVal button As MouseButtons, ByVal delta As Integer)
             If button = MouseButtons.None Then OnMouseWheel(New MouseEventArgs(button, 0, 20, 150, delta))
             If button <> MouseButtons.None Then OnMouseUp(New MouseEventArgs(button, 1, 20, 150, 0))
@@ -90,6 +94,42 @@ Public Class QuoteFormTests
     End Sub
 
     <Fact>
+    Public Sub F3FindsTheNextQuoteButNotWithAlt()
+        Using form As New QuoteForm()
+            form.Show()
+            form.mnuFileFirstNumericQuote.PerformClick()
+            form.gstrLastFindString = "T"
+            form.glngLastFindPos = 1
+            form.RaiseKeyUp(Keys.F3 Or Keys.Alt)
+            AssertShows(form, 1)
+            form.RaiseKeyUp(Keys.F3)
+            AssertShows(form, 2)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub WheelStepsBackAndForth()
+        Using form As New QuoteForm()
+            form.Show()
+            form.mnuFileFirstNumericQuote.PerformClick()
+            form.RaiseMouse(MouseButtons.None, -120)
+            AssertShows(form, 2)
+            form.RaiseMouse(MouseButtons.None, 120)
+            AssertShows(form, 1)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RightClickOpensTheFormMenu()
+        Using form As New QuoteForm()
+            form.Show()
+            form.RaiseMouse(MouseButtons.Right, 0)
+            Assert.True(form.mnuFormRightClick.DropDown.Visible)
+            form.mnuFormRightClick.DropDown.Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CopyPutsQuoteAndAuthorOnTheClipboard()
         Using form As New QuoteForm()
             form.Show()
@@ -116,6 +156,15 @@ Public Class QuoteFormTests
                 Threading.Thread.Sleep(100)
             Next
             Assert.Equal(form.fsQuotes, File.ReadAllText(opened).Trim())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EscClosesTheWindow()
+        Using form As New QuoteForm()
+            form.Show()
+            form.RaiseKeyPress(ChrW(27))
+            Assert.True(form.IsDisposed)
         End Using
     End Sub
 
