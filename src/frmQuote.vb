@@ -100,6 +100,8 @@ Partial Friend Class frmQuote
             'left click
             Case 2
             'right click
+                ' The menu's item stays hidden in the menu bar, so its drop-down is shown on its own.
+                mnuFormRightClick.DropDown.OwnerItem = Nothing
                 mnuFormRightClick.DropDown.Show(Me, eventArgs.Location)
             Case 4
             'middle click

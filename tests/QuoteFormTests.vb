@@ -124,6 +124,7 @@ Public Class QuoteFormTests
         Using form As New QuoteForm()
             form.Show()
             form.RaiseMouse(MouseButtons.Right, 0)
+            Application.DoEvents()
             Assert.True(form.mnuFormRightClick.DropDown.Visible)
             form.mnuFormRightClick.DropDown.Close()
         End Using
