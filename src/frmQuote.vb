@@ -215,9 +215,9 @@ Partial Friend Class frmQuote
 
             Case 2
             'right click
-                gstrLastFindString = lblAttribution.Text
-                ' The search restarts from the top, and the attribution text becomes the prompt's
-                ' default.
+                gstrLastFindString = Trim(lblAttribution.Text)
+                ' The search restarts from the top, and the attribution text, without the padding
+                ' that DisplayQuoteInWindow adds, becomes the prompt's default.
                 glngLastFindPos = 1
                 FindQuotePrompt()
 
