@@ -51,8 +51,7 @@ Partial Friend Class frmQuote
             'can happen when first QuoteNum is a label (below first quote)
             qc = 0
             Do While qc = 0
-                ' GetRandomQuoteNumber returns 0 when its random part and hour + minute + second
-                ' differ by a multiple of qmax + 1, so the loop draws again.
+                ' GetRandomQuoteNumber gives 1 to qmax here, so the first draw ends the loop.
                 qc = GetRandomQuoteNumber(qmax)
             Loop
             GetSelectedQuoteFromFile(qc, strline1, strline2)
@@ -690,10 +689,9 @@ numberedquotebeep:
             GetRandomQuoteNumber = Int(DatePart(DateInterval.Second, Now) + DatePart(DateInterval.Minute, Now) + DatePart(DateInterval.Hour, Now) + Int(Rnd() * DatePart(DateInterval.Second, Now)))
         Else
             ' Worked example: qmax = 100 and Rnd gives 0.5, so the first part is 51. At 10:20:30
-            ' the second part is 10 + 20 + 30 = 60. Abs(51 - 60) Mod 101 = 9; at 23:59:59,
-            ' Abs(51 - 141) Mod 101 = 90. The result lies in 0 to qmax, and is 0 whenever the two
-            ' parts differ by a multiple of qmax + 1.
-            GetRandomQuoteNumber = Math.Abs(Int(Rnd() * Math.Abs(qmax)) + 1 - Int(DatePart(DateInterval.Second, Now) + DatePart(DateInterval.Minute, Now) + DatePart(DateInterval.Hour, Now))) Mod (Math.Abs(qmax) + 1)
+            ' the second part is 10 + 20 + 30 = 60. Abs(51 - 60) Mod 100 + 1 = 10; at 23:59:59,
+            ' Abs(51 - 141) Mod 100 + 1 = 91. The result lies in 1 to qmax.
+            GetRandomQuoteNumber = Math.Abs(Int(Rnd() * Math.Abs(qmax)) + 1 - Int(DatePart(DateInterval.Second, Now) + DatePart(DateInterval.Minute, Now) + DatePart(DateInterval.Hour, Now))) Mod Math.Abs(qmax) + 1
         End If
     End Function
 

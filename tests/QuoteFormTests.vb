@@ -25,9 +25,12 @@ Public Class QuoteFormTests
             OnKeyPress(New KeyPressEventArgs(key))
         End Sub
 
-        Public Sub RaiseMouse(ByVal button As MouseButtons, ByVal delta As Integer)
-            If button = MouseButtons.None Then OnMouseWheel(New MouseEventArgs(button, 0, 20, 150, delta))
-            If button <> MouseButtons.None Then OnMouseUp(New MouseEventArgs(button, 1, 20, 150, 0))
+        Public Sub RaiseMouseWheel(ByVal delta As Integer)
+            OnMouseWheel(New MouseEventArgs(MouseButtons.None, 0, 20, 150, delta))
+        End Sub
+
+        Public Sub RaiseMouseUp(ByVal button As MouseButtons)
+            OnMouseUp(New MouseEventArgs(button, 1, 20, 150, 0))
         End Sub
     End Class
 
@@ -112,9 +115,9 @@ Public Class QuoteFormTests
         Using form As New QuoteForm()
             form.Show()
             form.mnuFileFirstNumericQuote.PerformClick()
-            form.RaiseMouse(MouseButtons.None, -120)
+            form.RaiseMouseWheel(-120)
             AssertShows(form, 2)
-            form.RaiseMouse(MouseButtons.None, 120)
+            form.RaiseMouseWheel(120)
             AssertShows(form, 1)
         End Using
     End Sub
@@ -123,7 +126,7 @@ Public Class QuoteFormTests
     Public Sub RightClickOpensTheFormMenu()
         Using form As New QuoteForm()
             form.Show()
-            form.RaiseMouse(MouseButtons.Right, 0)
+            form.RaiseMouseUp(MouseButtons.Right)
             Application.DoEvents()
             Assert.True(form.mnuFormRightClick.DropDown.Visible)
             form.mnuFormRightClick.DropDown.Close()
