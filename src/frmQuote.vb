@@ -772,9 +772,9 @@ numberedquotebeep:
         ' Str pads positive numbers with a leading space, so quote 5 of 120 shows as "Quote # 5/
         ' 120".
         frm.Text = "Quote #" & Str(qc) & "/" & Str(qmax)
-        ' Removes every character below code 32, including the CR/LF pairs joined in for percent
-        ' quotes.
-        strline1 = TrimWhitespace(strline1)
+        ' The CR/LF pairs joined in for percent quotes become spaces, so their lines' words stay
+        ' apart; then every character below code 32 is removed.
+        strline1 = TrimWhitespace(Replace(strline1, vbNewLine, " "))
         If gIntFileType = cintQuoteMarkDelimited Then 'quote mark delimited
             ' Quotes under 160 characters start one line lower; this applies only to quote-mark
             ' files.

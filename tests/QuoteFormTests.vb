@@ -4,7 +4,7 @@ Public Class QuoteFormTests
     Private Shared ReadOnly QuoteMarkFile As String() = {"""Alpha quote""", "- Ann", "Talk is cheap", "- Bob", """Third one""", "- Cy"}
     Private Shared ReadOnly QuoteMarkShown As String() = {"""Alpha quote"" - Ann", "Talk is cheap - Bob", """Third one"" - Cy"}
     Private Shared ReadOnly PercentFile As String() = {"%", "Alpha line one", "alpha two", "%", "Beta quote", "%", "Gamma quote", "%"}
-    Private Shared ReadOnly PercentShown As String() = {"Alpha line onealpha two", "Beta quote", "Gamma quote"}
+    Private Shared ReadOnly PercentShown As String() = {"Alpha line one alpha two", "Beta quote", "Gamma quote"}
 
     ' frmQuote on a quote file of the test's own, with CRLF line ends.
     Private Class QuoteForm
