@@ -540,10 +540,10 @@ numberedquotebeep:
     End Sub
 	
     Private Sub frmQuote_MouseWheel(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseWheel
-        MouseWheel_Renamed(eventArgs.Button, eventArgs.Delta, eventArgs.X, eventArgs.Y)
+        MouseWheelTurned(eventArgs.Button, eventArgs.Delta, eventArgs.X, eventArgs.Y)
     End Sub
 
-	Public Sub MouseWheel_Renamed(ByVal MouseKeys As Integer, ByVal Rotation As Integer, ByVal Xpos As Integer, ByVal Ypos As Integer)
+	Public Sub MouseWheelTurned(ByVal MouseKeys As Integer, ByVal Rotation As Integer, ByVal Xpos As Integer, ByVal Ypos As Integer)
         On Error Resume Next
 		' Positive rotation (wheel away from the user) steps back one quote.
 		If Rotation > 0 Then
