@@ -90,10 +90,6 @@ Partial Friend Class frmQuote
         ' MouseButtons.Left is &H100000, Right &H200000 and Middle &H400000, so this gives 1, 2 or
         ' 4.
         Dim Button As Short = eventArgs.Button \ &H100000
-        ' Keys.Shift, Control and Alt are &H10000, &H20000 and &H40000, so this gives 1, 2 or 4.
-        Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
-        Dim X As Single = VB6.PixelsToTwipsX(eventArgs.X)
-        Dim Y As Single = VB6.PixelsToTwipsY(eventArgs.Y)
         Select Case Button
             Case 1
             'left click
@@ -127,13 +123,11 @@ Partial Friend Class frmQuote
         Dim Shift As Short = eventArgs.KeyData \ &H10000
         Dim ctrl As Short
         Dim alt As Short
-        Dim shft As Short
 
         ' CShort(True) is -1, so each flag is -1 or 0, and bitwise Not on it works as a logical
         ' test.
         ctrl = CShort((Shift And 2) > 0)
         alt = CShort((Shift And 4) > 0)
-        shft = CShort((Shift And 1) > 0)
 
         Select Case KeyCode
 
@@ -204,9 +198,6 @@ Partial Friend Class frmQuote
 
     Private Sub lblAttribution_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles lblAttribution.MouseUp
         Dim Button As Short = eventArgs.Button \ &H100000
-        Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
-        Dim X As Single = VB6.PixelsToTwipsX(eventArgs.X)
-        Dim Y As Single = VB6.PixelsToTwipsY(eventArgs.Y)
         Select Case Button
             Case 1
             'left click
@@ -243,9 +234,6 @@ Partial Friend Class frmQuote
 
     Private Sub lblQuote_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles lblQuote.MouseUp
         Dim Button As Short = eventArgs.Button \ &H100000
-        Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
-        Dim X As Single = VB6.PixelsToTwipsX(eventArgs.X)
-        Dim Y As Single = VB6.PixelsToTwipsY(eventArgs.Y)
         Select Case Button
             Case 1
             'left click
