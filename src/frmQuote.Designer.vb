@@ -52,7 +52,7 @@ Imports VB6 = Microsoft.VisualBasic.Compatibility.VB6
 	Public WithEvents mnuHelp As System.Windows.Forms.ToolStripMenuItem
 	Public WithEvents mnuFormRightClickCopy As System.Windows.Forms.ToolStripMenuItem
 	Public WithEvents mnuFormRightClickPaste As System.Windows.Forms.ToolStripMenuItem
-	Public WithEvents mnuFormRighClickDiv1 As System.Windows.Forms.ToolStripSeparator
+	Public WithEvents mnuFormRightClickDiv1 As System.Windows.Forms.ToolStripSeparator
 	Public WithEvents mnuFormRightClickFind As System.Windows.Forms.ToolStripMenuItem
 	Public WithEvents mnuFormRightClickFindNext As System.Windows.Forms.ToolStripMenuItem
 	Public WithEvents mnuFormRightClickFindSelection As System.Windows.Forms.ToolStripMenuItem
@@ -102,7 +102,7 @@ Imports VB6 = Microsoft.VisualBasic.Compatibility.VB6
         Me.mnuFormRightClick = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuFormRightClickCopy = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuFormRightClickPaste = New System.Windows.Forms.ToolStripMenuItem
-        Me.mnuFormRighClickDiv1 = New System.Windows.Forms.ToolStripSeparator
+        Me.mnuFormRightClickDiv1 = New System.Windows.Forms.ToolStripSeparator
         Me.mnuFormRightClickFind = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuFormRightClickFindNext = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuFormRightClickFindSelection = New System.Windows.Forms.ToolStripMenuItem
@@ -399,11 +399,11 @@ Imports VB6 = Microsoft.VisualBasic.Compatibility.VB6
         Me.mnuFormRightClickPaste.Enabled = True
         Me.mnuFormRightClickPaste.Visible = True
         '
-        'mnuFormRighClickDiv1
+        'mnuFormRightClickDiv1
         '
-        Me.mnuFormRighClickDiv1.Enabled = True
-        Me.mnuFormRighClickDiv1.Visible = True
-        Me.mnuFormRighClickDiv1.Name = "mnuFormRighClickDiv1"
+        Me.mnuFormRightClickDiv1.Enabled = True
+        Me.mnuFormRightClickDiv1.Visible = True
+        Me.mnuFormRightClickDiv1.Name = "mnuFormRightClickDiv1"
         '
         'mnuFormRightClickFind
         '
@@ -495,7 +495,7 @@ Imports VB6 = Microsoft.VisualBasic.Compatibility.VB6
         Me.mnuFile.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFileNew, Me.mnuFileOpen, Me.mnuFileEdit, Me.mnuFilePrint, Me.mnuFileDivider1, Me.mnuFileFind, Me.mnuFileFindNext, Me.mnuFindOnInternet, Me.mnuFileDivider2, Me.mnuFileRandomQuote, Me.mnuFileByNumber, Me.mnuFileFirstNumericQuote, Me.mnuFilePreviousNumericQuote, Me.mnuFileNextNumericQuote, Me.mnuFileLastNumericQuote, Me.mnuFileDivider3, Me.mnuFileQuit})
         Me.mnuEdit.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuEditUndo, Me.mnuEditBlank1, Me.mnuEditCut, Me.mnuEditCopy, Me.mnuEditPaste, Me.mnuEditDivider2, Me.mnuEditPreferences})
         Me.mnuHelp.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuHelpAbout})
-        Me.mnuFormRightClick.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFormRightClickCopy, Me.mnuFormRightClickPaste, Me.mnuFormRighClickDiv1, Me.mnuFormRightClickFind, Me.mnuFormRightClickFindNext, Me.mnuFormRightClickFindSelection, Me.mnuFormRightClickFindAttribution, Me.mnuFormRightClickFindNextAttribution})
+        Me.mnuFormRightClick.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuFormRightClickCopy, Me.mnuFormRightClickPaste, Me.mnuFormRightClickDiv1, Me.mnuFormRightClickFind, Me.mnuFormRightClickFindNext, Me.mnuFormRightClickFindSelection, Me.mnuFormRightClickFindAttribution, Me.mnuFormRightClickFindNextAttribution})
         Me.Controls.Add(Me.MainMenu1)
         Me.MainMenu1.ResumeLayout(False)
         Me.ResumeLayout(False)
